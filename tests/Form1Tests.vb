@@ -23,23 +23,20 @@ Public Class Form1Tests
 
         Dim form1 As New Form1()
         form1.Show()
-        Try
-            form1.TextBoxIpAddress.Text = "127.0.0.1"
-            form1.TextBoxPort.Text = port.ToString()
+        form1.TextBoxIpAddress.Text = "127.0.0.1"
+        form1.TextBoxPort.Text = port.ToString()
+        form1.ButtonConnect.PerformClick()
+
+        Assert.Empty(form1.OwnedForms)
+        Assert.NotEqual("", form1.TextBoxMsg.Text.Trim())
+        Assert.DoesNotContain("TCPコネクション接続", form1.TextBoxMsg.Text)
+
+        Using board As New TestBoard(port)
+            board.Form1 = form1                             ' 終了時に閉じる
             form1.ButtonConnect.PerformClick()
-
-            Assert.Empty(form1.OwnedForms)
-            Assert.NotEqual("", form1.TextBoxMsg.Text.Trim())
-            Assert.DoesNotContain("TCPコネクション接続", form1.TextBoxMsg.Text)
-
-            Using board As New TestBoard(port)
-                form1.ButtonConnect.PerformClick()
-                Assert.True(form1.OwnedForms.OfType(Of Form2)().Single().Visible)
-                Assert.Contains("TCPコネクション接続", form1.TextBoxMsg.Text)
-            End Using
-        Finally
-            form1.Dispose()
-        End Try
+            Assert.True(form1.OwnedForms.OfType(Of Form2)().Single().Visible)
+            Assert.Contains("TCPコネクション接続", form1.TextBoxMsg.Text)
+        End Using
     End Sub
 
     <Fact>
@@ -48,22 +45,19 @@ Public Class Form1Tests
         listener.Start()
         Dim form1 As New Form1()
         form1.Show()
-        Try
-            form1.TextBoxPort.Text = DirectCast(listener.LocalEndpoint, IPEndPoint).Port.ToString()
-            form1.ButtonConnect.PerformClick()              ' アドレスが空
-            Assert.Contains("IPアドレス", form1.TextBoxMsg.Text)
+        form1.TextBoxPort.Text = DirectCast(listener.LocalEndpoint, IPEndPoint).Port.ToString()
+        form1.ButtonConnect.PerformClick()                  ' アドレスが空
+        Assert.Contains("IPアドレス", form1.TextBoxMsg.Text)
 
-            form1.TextBoxIpAddress.Text = "127.0.0.1"
-            form1.TextBoxPort.Text = "70000"
-            form1.ButtonConnect.PerformClick()
-            Assert.Contains("ポート番号", form1.TextBoxMsg.Text)
+        form1.TextBoxIpAddress.Text = "127.0.0.1"
+        form1.TextBoxPort.Text = "70000"
+        form1.ButtonConnect.PerformClick()
+        Assert.Contains("ポート番号", form1.TextBoxMsg.Text)
 
-            Assert.Empty(form1.OwnedForms)
-            Assert.False(listener.Pending())
-        Finally
-            form1.Dispose()
-            listener.Stop()
-        End Try
+        Assert.Empty(form1.OwnedForms)
+        Assert.False(listener.Pending())
+        form1.Close()
+        listener.Stop()
     End Sub
 
 End Class

@@ -79,7 +79,12 @@ Friend Class TestBoard
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        If Form1 IsNot Nothing Then Form1.Close()
+        If Form1 IsNot Nothing Then
+            For Each owned As Form In Form1.OwnedForms                ' LAN ウィンドウを先に閉じる
+                owned.Close()
+            Next
+            Form1.Close()
+        End If
         listener.Stop()
     End Sub
 
