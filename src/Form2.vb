@@ -165,10 +165,11 @@ Public Class Form2
 
     'ToolStripButtonPenColor　に色の付いた四角を描画する
     Private Sub DrawColorBox(ByVal image As Image, ByVal col As Color)
-        Dim gr As Graphics = Graphics.FromImage(image)
-        ' An 11x11 square at (3,3) is drawn on the 16x16 icon. Redrawing it replaces the previous
-        ' colour.
-        gr.FillRectangle(New SolidBrush(col), 3, 3, 11, 11)
+        Using gr As Graphics = Graphics.FromImage(image), brush As New SolidBrush(col)
+            ' An 11x11 square at (3,3) is drawn on the 16x16 icon. Redrawing it replaces the previous
+            ' colour.
+            gr.FillRectangle(brush, 3, 3, 11, 11)
+        End Using
     End Sub
 
     'ペンサイズドロップダウン動作
@@ -249,7 +250,12 @@ Public Class Form2
         ' The reply holds eight big-endian 16-bit values at offsets 0 to 14, then a status byte at
         ' offset 16.
         Dim Buffer As Byte() = New Byte(100) {}        ' 受信バッファー
-        Dim bytesRead As Integer = stream.Read(Buffer, 0, Buffer.Length)
+        Dim bytesRead As Integer = 0
+        Do While bytesRead < 17                         ' 17バイトの応答が揃うまで受信
+            Dim length As Integer = stream.Read(Buffer, bytesRead, 17 - bytesRead)
+            If (length = 0) Then Throw New IOException("基板が接続を切断しました")   ' 相手が切断した
+            bytesRead += length
+        Loop
 
         'TouchPanel の座標とステータスの表示更新
         lblXpos.Text = GetBigInt16(Buffer, 0).ToString()

@@ -17,7 +17,8 @@ Public Class Form2Tests
     Public Sub MonitorShowsTheReplyValuesAndPenDown()
         Using board As New TestBoard()
             Dim lan As Form2 = board.Open()
-            board.Reply = New Byte() {&H1, &H2C, &H0, &HC8, &HA, &HBC, &H12, &H34, &H0, &H10, &H0, &H20, &HF, &HF0, &HE, &HD0, &H80}
+            Dim touched As Byte() = {&H1, &H2C, &H0, &HC8, &HA, &HBC, &H12, &H34, &H0, &H10, &H0, &H20, &HF, &HF0, &HE, &HD0, &H80}
+            board.Reply = touched
             TestBoard.WaitUntil(Function() lan.lblXpos.Text = "300")
 
             Assert.Equal("200", lan.lblYpos.Text)
@@ -32,6 +33,12 @@ Public Class Form2Tests
             board.Reply = New Byte(16) {}
             TestBoard.WaitUntil(Function() lan.lblXpos.Text = "0")
             Assert.Equal(Color.DarkRed, lan.PictureBoxPenDown.BackColor)
+
+            board.SplitReply = True                                  ' 応答が分かれて届いても 17 バイト揃えて表示する
+            board.Reply = touched
+            TestBoard.WaitUntil(Function() lan.lblXpos.Text = "300")
+            Assert.Equal("0x0ED0", lan.lblYmax.Text)
+            Assert.Equal(Color.Red, lan.PictureBoxPenDown.BackColor)
         End Using
     End Sub
 

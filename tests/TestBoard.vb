@@ -13,6 +13,7 @@ Friend Class TestBoard
     Friend ReadOnly Commands As New BlockingCollection(Of Byte())    ' 受信したコマンド
     Friend Reply As Byte() = New Byte(16) {}                         ' 応答データ
     Friend StreamEnded As Boolean = False                            ' クライアントが切断した
+    Friend SplitReply As Boolean = False                             ' 応答を 2 回に分けて送る
     Friend Form1 As Form1
 
     Public Sub New(Optional ByVal port As Integer = 0)
@@ -37,7 +38,14 @@ Friend Class TestBoard
                 Dim length As Integer = stream.Read(buffer, 0, buffer.Length)
                 Do While length > 0
                     Commands.Add(buffer.Take(length).ToArray())
-                    stream.Write(Reply, 0, Reply.Length)
+                    Dim sent As Byte() = Reply
+                    If SplitReply Then
+                        stream.Write(sent, 0, 8)
+                        Thread.Sleep(50)
+                        stream.Write(sent, 8, sent.Length - 8)
+                    Else
+                        stream.Write(sent, 0, sent.Length)
+                    End If
                     length = stream.Read(buffer, 0, buffer.Length)
                 Loop
                 StreamEnded = True
