@@ -204,40 +204,40 @@ Public Class Form2
 
         Dim Leng As Integer
         ' Only one command goes out per tick, chosen in this priority order. Other pending
-        ' requests stay set and go out on later ticks. If nothing is pending, the one-byte &H30
+        ' requests stay set and go out on later ticks. If nothing is pending, the one-byte GetData
         ' command is sent so a reply is still returned.
         If (SendMsgReq = True) Then
             'メッセージ送信要求があれば
-            Buffer(0) = &H34                   ' コマンドコード
+            Buffer(0) = LanCmd.TextMsg         ' コマンドコード
             System.Array.Copy(AsciiData, 0, Buffer, 1, AsciiData.Length)
             Leng = AsciiData.Length + 1             ' コマンドの長さ
             SendMsgReq = False
         ElseIf (CalibrationReq = True) Then
-            Buffer(0) = &H35                   ' コマンドコード
+            Buffer(0) = LanCmd.Calibration     ' コマンドコード
             Leng = 1                                ' コマンドの長さ
             CalibrationReq = False
         ElseIf (LcdClearReq = True) Then
-            Buffer(0) = &H33                   ' コマンドコード
+            Buffer(0) = LanCmd.LcdClear        ' コマンドコード
             Buffer(1) = LcdClearColor.R             ' 色設定
             Buffer(2) = LcdClearColor.G
             Buffer(3) = LcdClearColor.B
             Leng = 4                                ' コマンドの長さ
             LcdClearReq = False
         ElseIf (PenColReq = True) Then
-            Buffer(0) = &H31                   ' コマンドコード
+            Buffer(0) = LanCmd.PenColor        ' コマンドコード
             Buffer(1) = PenColor.R                  ' 色設定
             Buffer(2) = PenColor.G
             Buffer(3) = PenColor.B
             Leng = 4                                ' コマンドの長さ
             PenColReq = False
         ElseIf (PenSizeReq = True) Then
-            Buffer(0) = &H32                   ' コマンドコード
+            Buffer(0) = LanCmd.PenSize         ' コマンドコード
             ' PenSize is always 1 to 4, so it fits in a byte.
             Buffer(1) = CByte(PenSize)              ' サイズ
             Leng = 2                                ' コマンドの長さ
             PenSizeReq = False
         Else
-            Buffer(0) = &H30                   ' コマンドコード
+            Buffer(0) = LanCmd.GetData         ' コマンドコード
             Leng = 1                                ' コマンドの長さ
         End If
 
@@ -267,12 +267,12 @@ Public Class Form2
         lblXmax.Text = "0x" + GetBigInt16(Buffer, 12).ToString("X4")
         lblYmax.Text = "0x" + GetBigInt16(Buffer, 14).ToString("X4")
         ' Bit 7 of the status byte is pen down and bit 6 is calibration in progress.
-        If ((Buffer(16) And &H80) <> 0) Then            ' ペンダウンセンサーのチェック
+        If ((Buffer(16) And LanCmdFlag.PenDown) <> 0) Then  ' ペンダウンセンサーのチェック
             PictureBoxPenDown.BackColor = Color.Red
         Else
             PictureBoxPenDown.BackColor = Color.DarkRed
         End If
-        If ((Buffer(16) And &H40) <> 0) Then            '  キャリブレーションフラグのチェック
+        If ((Buffer(16) And LanCmdFlag.Calibration) <> 0) Then  '  キャリブレーションフラグのチェック
             ' The panel is switched only when the state changes, using CalibrationFlag to track
             ' what is shown.
             If (CalibrationFlag = False) Then
