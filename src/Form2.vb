@@ -309,7 +309,7 @@ Public Class Form2
     'ビッグインディアンのUInt16 を取り出す 
     Private Function GetBigInt16(ByVal value() As Byte, ByVal Index As Integer) As UInt16
         ' The high byte comes first. For example, bytes &H01, &H2C give 256 + 44 = 300.
-        Return CType((CType(value(Index), UInt16) << 8) + value(Index + 1), UInt16)
+        Return (CType(value(Index), UInt16) << 8) + value(Index + 1)
     End Function
 
     ' タイマー動作
